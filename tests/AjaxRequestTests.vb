@@ -1,7 +1,3 @@
-Imports System.Net
-Imports System.Net.Http
-Imports Xunit
-
 ' Sends requests to the site that tests/run has started.
 Public Class AjaxRequestTests
     Private Const Page As String = "http://127.0.0.1:8080/OP/OPAjaxRequest.aspx"
